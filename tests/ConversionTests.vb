@@ -41,7 +41,7 @@ Public Class ConversionTests
     End Sub
 
     ' An image of rgb(200,100,50) with a white pixel first and a black one last.
-    Private Function MakeImage(name As String, width As Integer, height As Integer) As String
+    Private Function MakeImage(ByVal name As String, ByVal width As Integer, ByVal height As Integer) As String
         Dim file = Path.Combine(folder, name & ".png")
         Using picture As New Bitmap(width, height)
             Using paint = Graphics.FromImage(picture)
@@ -55,7 +55,7 @@ Public Class ConversionTests
     End Function
 
     ' Clicks 'Abrir Imagem', picks the image in the Open dialog and answers the message box.
-    Private Sub OpenAndAnswer(image As String)
+    Private Sub OpenAndAnswer(ByVal image As String)
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "conversorbitmap9bitsBRG.exe") & """") With {.UseShellExecute = False}
         start.EnvironmentVariables("MONO_IOMAP") = "all"
         program = Process.Start(start)
@@ -68,7 +68,7 @@ Public Class ConversionTests
         Threading.Thread.Sleep(1000)
     End Sub
 
-    Private Function WaitForWindow(title As String) As String
+    Private Function WaitForWindow(ByVal title As String) As String
         For attempt = 1 To 60
             Dim found = Xdotool("search --name ""^" & title & "$""")
             If found <> "" Then Return found.Split(ControlChars.Lf)(0)
@@ -77,7 +77,7 @@ Public Class ConversionTests
         Throw New TimeoutException("no window '" & title & "'")
     End Function
 
-    Private Shared Function Xdotool(arguments As String) As String
+    Private Shared Function Xdotool(ByVal arguments As String) As String
         Dim start As New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         Using run = Process.Start(start)
             Dim output = run.StandardOutput.ReadToEnd().Trim()
