@@ -19,9 +19,11 @@ Public Class Form1
             buffbitmap = New Bitmap(OpenFileDialog1.FileName)
             Dim AVRbitmap As New Bitmap(buffbitmap.Width, buffbitmap.Height)
             Dim nome_arquivo As String = ""
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = buffbitmap
             If buffbitmap.Height <> 224 Or buffbitmap.Width <> 198 Then
                 MsgBox("A imagem deve ter 198 pixels de largura e 224 pixels de Altura")
+                AVRbitmap.Dispose()
                 Exit Sub
             End If
             ProgressBar1.Maximum = buffbitmap.Height - 1
@@ -64,10 +66,11 @@ Public Class Form1
 
                 my_path = Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName) & ".bin"
                 My.Computer.FileSystem.WriteAllBytes(my_path, img_bytes, False)
+                If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
                 PictureBox2.Image = AVRbitmap
                 MsgBox("conversão terminada..." & vbNewLine & "Arquivo " & Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName) & ".bin gerado com sucesso")
             Catch ex As Exception
-                MsgBox("")
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub

@@ -70,7 +70,7 @@ Public Class ConversionTests
 
     Private Function WaitForWindow(ByVal title As String) As String
         For attempt = 1 To 60
-            Dim found = Xdotool("search --name ""^" & title & "$""")
+            Dim found = Xdotool("search --onlyvisible --name ""^" & title & "$""")
             If found <> "" Then Return found.Split(ControlChars.Lf)(0)
             Threading.Thread.Sleep(500)
         Next
