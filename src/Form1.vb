@@ -18,7 +18,6 @@ Public Class Form1
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             buffbitmap = New Bitmap(OpenFileDialog1.FileName)
             Dim AVRbitmap As New Bitmap(buffbitmap.Width, buffbitmap.Height)
-            Dim nome_arquivo As String = ""
             If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = buffbitmap
             If buffbitmap.Height <> 224 Or buffbitmap.Width <> 198 Then
